@@ -1,0 +1,116 @@
+namespace REstaurante
+{ 
+    using System;
+    using System.Data;
+    using Npgsql; 
+    using System.Threading.Tasks;
+
+    using Xamarin.Forms;
+
+    public class conexao_postgres{
+
+        public static login l = new login();
+
+        private static NpgsqlConnection conn ;
+        
+        static string connString => "Server = " + System.IO.File.ReadAllText(l.file) +"; Port = 5432; Database = " + System.IO.File.ReadAllText(l.txt_base) + "; User Id = postgres; password = postgres; Pooling = false; Connection Lifetime = 0; Timeout=5;";
+
+        public static NpgsqlConnection bancoDbOpen(){
+            conn = new NpgsqlConnection(connString);
+            conn.Open();
+            return conn;
+        }
+
+        public static Task<string> excutar_script(string script)
+        {          
+                return Task.Run(() =>
+                {
+                    string e = null;
+                    try
+                    {                 
+                        new NpgsqlCommand(script, bancoDbOpen()).ExecuteNonQuery();                                               
+                        bancoDbOpen().Close();
+                    }
+                    catch (Exception ex)
+                    {
+                        e = ex.Message;                                                   
+                        bancoDbOpen().Close();
+                    }
+                    return e;
+                });            
+        }
+
+        public static Task<DataTable> consulta(string script)
+        {           
+                return Task.Run(() =>
+                {
+                    DataTable dt = new DataTable();
+                    try
+                    {
+                        NpgsqlDataAdapter da = new NpgsqlDataAdapter(script, bancoDbOpen());                    
+                        da.Fill(dt);
+                        bancoDbOpen().Close();
+                    }
+                    catch (Exception)
+                    {
+                        throw;
+                    }
+                    return dt;
+                });            
+        }
+
+        public static Task<int> retornar_count(string script)
+        {
+
+            int count = 0; 
+
+            return Task.Run(() =>
+            {
+                NpgsqlDataReader Ler = new NpgsqlCommand(script, bancoDbOpen()).ExecuteReader();
+
+                while (Ler.Read())
+                {
+                    count = Convert.ToInt32(Ler[0].ToString());
+                }
+                bancoDbOpen().Close();
+
+                return count;
+            });
+        }
+
+        public static Task<double> retornar_valor(string script){
+
+            double valor = 0; 
+
+            return Task.Run(() =>
+            {
+                NpgsqlDataReader Ler = new NpgsqlCommand(script, bancoDbOpen()).ExecuteReader();
+
+                while (Ler.Read())
+                {
+                    valor = Convert.ToDouble(Ler[0].ToString());
+                }
+                bancoDbOpen().Close();
+
+                return valor;
+            });            
+        }
+
+        public static Task<string> retornar_string(string script){
+
+            string str = "";
+
+            return Task.Run(() =>
+            {
+                NpgsqlDataReader Ler = new NpgsqlCommand(script, bancoDbOpen()).ExecuteReader();
+
+                while (Ler.Read())
+                {
+                    str = Convert.ToString(Ler[0].ToString());                
+                }
+                bancoDbOpen().Close();
+                return str;
+            });
+        }
+    }
+}
