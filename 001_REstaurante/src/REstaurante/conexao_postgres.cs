@@ -21,14 +21,25 @@ namespace REstaurante
             return conn;
         }
 
-        public static Task<string> excutar_script(string script)
+        // Os valores de parametros entram no script como $1, $2...
+        static NpgsqlCommand comando(string script, object[] parametros)
+        {
+            NpgsqlCommand cmd = new NpgsqlCommand(script, bancoDbOpen());
+            foreach (object valor in parametros)
+            {
+                cmd.Parameters.Add(new NpgsqlParameter { Value = valor });
+            }
+            return cmd;
+        }
+
+        public static Task<string> excutar_script(string script, params object[] parametros)
         {          
                 return Task.Run(() =>
                 {
                     string e = null;
                     try
                     {                 
-                        new NpgsqlCommand(script, bancoDbOpen()).ExecuteNonQuery();                                               
+                        comando(script, parametros).ExecuteNonQuery();                                               
                         bancoDbOpen().Close();
                     }
                     catch (Exception ex)
@@ -96,13 +107,13 @@ namespace REstaurante
             });            
         }
 
-        public static Task<string> retornar_string(string script){
+        public static Task<string> retornar_string(string script, params object[] parametros){
 
             string str = "";
 
             return Task.Run(() =>
             {
-                NpgsqlDataReader Ler = new NpgsqlCommand(script, bancoDbOpen()).ExecuteReader();
+                NpgsqlDataReader Ler = comando(script, parametros).ExecuteReader();
 
                 while (Ler.Read())
                 {

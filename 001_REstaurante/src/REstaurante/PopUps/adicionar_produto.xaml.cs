@@ -58,7 +58,7 @@ namespace REstaurante.PopUps
             // valor_prod stays 0 and xvalor stays empty.
             foreach (System.Data.DataRow row in conexao_postgres.consulta("select * from grade_produtos where cod_produto = '" + cod_sql + "'").Result.Rows)
             {
-                cod_grade = row["codigo_grade"].ToString();
+                cod_grade = row["codigo"].ToString();
                 valor_prod = Convert.ToDouble(row["vr_vista"]);
                 xvalor.Text = Convert.ToDouble(row["vr_vista"]).ToString("N2");
             }

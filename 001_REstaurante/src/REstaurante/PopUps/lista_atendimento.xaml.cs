@@ -1,5 +1,4 @@
 using Rg.Plugins.Popup.Pages;
-using Rg.Plugins.Popup.Animations;
 using System;
 using System.Globalization;
 using System.Linq;

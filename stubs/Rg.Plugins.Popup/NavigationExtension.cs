@@ -1,0 +1,21 @@
+// Stand-in for Rg.Plugins.Popup's INavigation extensions: they act on the one popup stack.
+using System.Threading.Tasks;
+using Rg.Plugins.Popup.Pages;
+using Rg.Plugins.Popup.Services;
+using Xamarin.Forms;
+
+namespace Rg.Plugins.Popup.Extensions
+{
+    public static class NavigationExtension
+    {
+        public static Task PushPopupAsync(this INavigation navigation, PopupPage page, bool animate = true)
+        {
+            return PopupNavigation.Instance.PushAsync(page, animate);
+        }
+
+        public static Task PopAllPopupAsync(this INavigation navigation, bool animate = true)
+        {
+            return PopupNavigation.Instance.PopAllAsync(animate);
+        }
+    }
+}
