@@ -44,18 +44,6 @@ namespace Xamarin.Forms
 
         public override void Post(SendOrPostCallback d, object state) => queue.Add(() => d(state));
 
-        public override void Send(SendOrPostCallback d, object state)
-        {
-            if (IsMainThread)
-            {
-                d(state);
-                return;
-            }
-            using var done = new ManualResetEventSlim();
-            Post(_ => { try { d(state); } finally { done.Set(); } }, null);
-            done.Wait();
-        }
-
         // An async void method counts as the app's pending work until it ends.
         public override void OperationStarted() => Interlocked.Increment(ref operations);
 

@@ -32,6 +32,13 @@ namespace Xamarin.Forms.Platform.Android
             this.app = app;
             this.loop = loop;
             loop.Crashed = e => Print("ERRO: " + e.GetBaseException().Message);
+            // As on Android, a new MainPage takes the place of the modal pages shown above the old one.
+            app.PropertyChanged += (sender, e) =>
+            {
+                if (e.PropertyName == nameof(Application.MainPage))
+                    while (app.MainPage.Navigation.ModalStack.Count > 0)
+                        app.MainPage.Navigation.PopModalAsync(false);
+            };
             MessagingCenter.Subscribe<Page, AlertArguments>(this, Page.AlertSignalName, (page, alert) =>
             {
                 Print("ALERTA " + alert.Title + ": " + alert.Message);

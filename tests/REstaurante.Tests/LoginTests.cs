@@ -41,6 +41,7 @@ namespace REstaurante.Tests
             Assert.Contains("== login", Fazer("tap logout.png"));
             Fazer("quit");
             Assert.Contains("== login", Iniciar());
+            Assert.Contains("== login", Fazer("type xuser 7", "tap ENTRAR", "tap logout.png"));
         }
     }
 

@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports Proyecto1
 
 Public Class RestoProTests
@@ -16,9 +17,13 @@ Public Class RestoProTests
     End Function
 
     <Fact>
-    Public Sub ElMenuTieneSusPantallas()
-        Using menu As New RestoPro()
+    Public Sub ElInicioAbreElMenuConSusPantallas()
+        ' La ventana principal que crea el inicio del programa (My.Application).
+        Dim aplicacion = GetType(RestoPro).Assembly.GetType("My.MyProject").GetProperty("Application", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        aplicacion.GetType().GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(aplicacion, Nothing)
+        Using menu As Form = aplicacion.GetType().GetProperty("MainForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(aplicacion)
             menu.Show()
+            Assert.IsType(Of RestoPro)(menu)
             Assert.Equal("Menu", menu.Text)
             Assert.Equal({"Mostrador", "Cocina", "Parametros"}, menu.MainMenuStrip.Items.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray())
             Assert.Equal({"Platos", "Ingredientes", "Ingredientes de un plato"}, Item(menu, "Cocina").DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray())
