@@ -63,21 +63,10 @@ namespace Java.Util
 {
     public class UUID
     {
-        readonly Guid value;
-
-        UUID(Guid value)
-        {
-            this.value = value;
-        }
-
         public static UUID FromString(string name)
         {
-            return new UUID(Guid.Parse(name));
-        }
-
-        public override string ToString()
-        {
-            return value.ToString();
+            Guid.Parse(name);
+            return new UUID();
         }
     }
 }
