@@ -20,12 +20,24 @@ namespace REstaurante.Tests
         public void Mesa_livre_abre_uma_venda_nova()
         {
             Sql("insert into mesas_abertas_fechada (nr_mesa) values (1), (2)");
-            Sql("insert into vendas (venda) values ('100')");
             Entrar();
 
+            // With no sale yet, the first one is sale 1.
             Assert.Contains("abas: [PRODUTOS] | COMANDA", Fazer("type xnmesa 2", "tap verifica.png"));
-            Assert.Equal("O|101|0.00|7", Mesa(2));
-            Assert.Equal("7|7", Valor("select cod_vendedor || '|' || garcon from vendas where venda = '101'"));
+            Assert.Equal("O|1|0.00|7", Mesa(2));
+            Assert.Equal("7|7", Valor("select cod_vendedor || '|' || garcon from vendas where venda = '1'"));
+        }
+
+        [Fact]
+        public void Numero_de_mesa_que_nao_e_numero_mostra_o_erro()
+        {
+            Sql("insert into mesas_abertas_fechada (nr_mesa) values (1)");
+            Entrar();
+
+            string impresso = Fazer("type xnmesa abc", "tap verifica.png");
+            Assert.Contains("ALERTA : System.FormatException", impresso);
+            Assert.DoesNotContain("ERRO:", impresso);
+            Assert.Contains("== paginaInicial", impresso);
         }
 
         [Fact]
@@ -66,6 +78,18 @@ namespace REstaurante.Tests
             Fazer("select xlist 0", "tap ADICIONAR");
             Assert.Equal("8.00", Valor("select valor from vendas_itens where itens = 2"));
             Assert.Equal("O|55|39.50|7", Mesa(1));
+        }
+
+        [Fact]
+        public void Quantidade_vazia_adiciona_um_item()
+        {
+            Cardapio();
+            Sql("insert into mesas_abertas_fechada values (1, '55', 'O', 0, 7)");
+            Entrar();
+            Fazer("type xnmesa 1", "tap verifica.png", "select xlist 0", "type xquantidade");
+
+            Assert.Contains("ALERTA Aviso: Item adicionado ao pedido.", Fazer("tap ADICIONAR"));
+            Assert.Equal("1.000|10.50|10.50", Valor("select quantidade || '|' || valor || '|' || total from vendas_itens"));
         }
 
         [Fact]

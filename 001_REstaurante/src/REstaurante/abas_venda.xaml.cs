@@ -51,7 +51,7 @@ namespace REstaurante
                 cod_venda = Convert.ToInt32(num_venda),
                 cod_produto = item.cod_produto,
                 cod_grade = item.cod_grade,
-                quantidade_ = Convert.ToDouble(item.quantidade),
+                quantidade_ = Convert.ToDouble(String.IsNullOrEmpty(item.quantidade) ? "1" : item.quantidade),
                 cod_departamento = item.cod_departamento,
                 observacao = item.observacao
             };

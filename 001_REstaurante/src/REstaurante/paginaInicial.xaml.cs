@@ -150,7 +150,7 @@ namespace REstaurante
                     if (t1 == "A") //comparo se o retorno da string e igual a A 
                     {
                         await Navigation.PushPopupAsync(new loading());
-                        string cod_venda = conexao_postgres.retornar_string("select max(cast(venda as integer))+1 from vendas").Result;
+                        string cod_venda = conexao_postgres.retornar_string("select coalesce(max(cast(venda as integer)),0)+1 from vendas").Result;
                         await Task.Delay(300);
                         string insert_vendas = conexao_postgres.excutar_script("insert into vendas(cod_empresa,cod_destinatario,venda,cod_vendedor,garcon,data,data_hora) values(1,1,'" + cod_venda + "'," + cod_user + "," + cod_user + ",now(),current_time)").Result;// insiro os itens na tabela venda para liberar o id e numero de venda
                         await Task.Delay(100);
@@ -187,7 +187,7 @@ namespace REstaurante
             }
             catch (Exception ex)
             {
-                DisplayAlert("", ex.ToString(), "");
+                DisplayAlert("", ex.ToString(), "Ok");
             }
         }
 
