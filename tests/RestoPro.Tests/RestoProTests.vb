@@ -31,6 +31,37 @@ Public Class RestoProTests
         End Using
     End Sub
 
+    ' Cierra la pantalla y la abre otra vez desde el menu.
+    Private Shared Function Reabrir(menu As Form, grupo As String, titulo As String, abierta As Form) As Form
+        abierta.Close()
+        Application.DoEvents()
+        Item(menu, grupo, titulo).PerformClick()
+        Dim otraVez = Pantalla(titulo)
+        Assert.NotSame(abierta, otraVez)
+        Return otraVez
+    End Function
+
+    Private Shared Function Grilla(pantalla As Form) As DataGridView
+        Return pantalla.Controls.OfType(Of DataGridView)().Single()
+    End Function
+
+    Private Shared Function Filas(pantalla As Form) As List(Of String())
+        Return Grilla(pantalla).Rows.Cast(Of DataGridViewRow)().Where(Function(f) Not f.IsNewRow).Select(Function(f) f.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.FormattedValue)).ToArray()).ToList()
+    End Function
+
+    ' Escribe un valor en cada celda de la fila nueva, una tras otra, como el usuario.
+    Private Shared Function EscribirFilaNueva(pantalla As Form) As String()
+        Dim g = Grilla(pantalla)
+        Dim fila = g.NewRowIndex
+        Dim valores = Enumerable.Range(0, g.ColumnCount).Select(Function(c) "R" & c & "-" & DateTime.Now.Ticks).ToArray()
+        For columna = 0 To valores.Length - 1
+            g.CurrentCell = g.Rows(fila).Cells(columna)
+            g.BeginEdit(False)
+            g.EditingControl.Text = valores(columna)
+        Next
+        Return valores
+    End Function
+
     <Theory>
     <InlineData("Cocina", "Platos")>
     <InlineData("Cocina", "Ingredientes")>
@@ -48,25 +79,36 @@ Public Class RestoProTests
             Assert.NotNull(abierta)
             Assert.NotNull(Pantalla("Empleados"))
 
-            ' Se escribe en la fila nueva de la grilla, y la pantalla se cierra.
-            Dim valor = "R" & DateTime.Now.Ticks
-            Dim grilla = abierta.Controls.OfType(Of DataGridView)().Single()
-            grilla.CurrentCell = grilla.Rows(grilla.NewRowIndex).Cells(0)
-            grilla.BeginEdit(False)
-            grilla.EditingControl.Text = valor
-            abierta.Close()
-            Application.DoEvents()
-
-            Item(menu, grupo, titulo).PerformClick()
-            Dim otraVez = Pantalla(titulo)
-            Assert.NotSame(abierta, otraVez)
-            Dim filas = otraVez.Controls.OfType(Of DataGridView)().Single().Rows.Cast(Of DataGridViewRow)().Where(Function(f) Not f.IsNewRow)
-            Dim valores = filas.SelectMany(Function(f) f.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.FormattedValue))).ToList()
-            Assert.Contains(valor, valores)
-            Assert.DoesNotContain(filas, Function(f) f.Cells.Cast(Of DataGridViewCell)().All(Function(c) CStr(c.FormattedValue) = ""))
+            ' Lo escrito en la fila nueva es un solo registro, y no queda ninguna fila en blanco.
+            Dim valores = EscribirFilaNueva(abierta)
+            Dim guardadas = Filas(Reabrir(menu, grupo, titulo, abierta))
+            Assert.Single(guardadas, Function(f) f.SequenceEqual(valores))
+            Assert.DoesNotContain(guardadas, Function(f) f.All(Function(v) v = ""))
             For Each f In Application.OpenForms.Cast(Of Form)().ToList()
                 f.Close()
             Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaFilaBorradaNoVuelve()
+        Using menu As New RestoPro()
+            menu.Show()
+            Item(menu, "Cocina", "Ingredientes de un plato").PerformClick()
+            Dim valores = EscribirFilaNueva(Pantalla("Ingredientes de un plato"))
+            Dim abierta = Reabrir(menu, "Cocina", "Ingredientes de un plato", Pantalla("Ingredientes de un plato"))
+            Dim archivo = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(RestoPro).Assembly.Location), "IngredientesDeUnPlato.xml")
+            Assert.Contains(valores(0), IO.File.ReadAllText(archivo))
+
+            ' La fila se elige por su encabezado y se borra con la tecla Suprimir: sale del archivo enseguida.
+            Dim g = Grilla(abierta)
+            Dim fila = g.Rows.Cast(Of DataGridViewRow)().Single(Function(f) CStr(f.Cells(0).Value) = valores(0))
+            g.ClearSelection()
+            fila.Selected = True
+            g.GetType().GetMethod("ProcessDataGridViewKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New KeyEventArgs(Keys.Delete)})
+            Assert.DoesNotContain(valores(0), IO.File.ReadAllText(archivo))
+            Assert.DoesNotContain(Filas(Reabrir(menu, "Cocina", "Ingredientes de un plato", abierta)), Function(f) f(0) = valores(0))
+            Pantalla("Ingredientes de un plato").Close()
         End Using
     End Sub
 End Class
