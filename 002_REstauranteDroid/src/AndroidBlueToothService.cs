@@ -27,10 +27,11 @@ namespace REstaurante.Droid
             // Takes the first paired device with exactly this name. With no adapter or no match,
             // nothing is sent and no exception is raised.
             var device = bluetoothAdapter?.BondedDevices.Where(bd => bd?.Name == deviceName).FirstOrDefault();
+            BluetoothSocket socket = null;
             try
             {
                 await Task.Delay(200);
-                BluetoothSocket socket = device?.CreateRfcommSocketToServiceRecord(Java.Util.UUID.FromString("00001101-0000-1000-8000-00805f9b34fb"));
+                socket = device?.CreateRfcommSocketToServiceRecord(Java.Util.UUID.FromString("00001101-0000-1000-8000-00805f9b34fb"));
                 socket?.Connect();
                 var buffer = Encoding.UTF8.GetBytes(text);
                 socket?.OutputStream.Write(buffer, 0, buffer.Length);
@@ -38,6 +39,8 @@ namespace REstaurante.Droid
             }
             catch (Exception ex)
             {
+                // A failed connect or write still releases the socket.
+                socket?.Close();
                 throw ex;
             }
         }
@@ -47,12 +50,13 @@ namespace REstaurante.Droid
             // Takes the first paired device with exactly this name. With no adapter or no match,
             // the socket stays null and every call after this is skipped.
             BluetoothDevice device = bluetoothAdapter?.BondedDevices.Where(bd => bd?.Name == deviceName).FirstOrDefault();
+            BluetoothSocket socket = null;
             try
             {
                 await Task.Delay(200);
                 // This is the standard Serial Port Profile UUID used by serial devices such as
                 // receipt printers.
-                BluetoothSocket socket = device?.CreateRfcommSocketToServiceRecord(Java.Util.UUID.FromString("00001101-0000-1000-8000-00805f9b34fb"));
+                socket = device?.CreateRfcommSocketToServiceRecord(Java.Util.UUID.FromString("00001101-0000-1000-8000-00805f9b34fb"));
                 socket?.Connect();
                 var buffer = Encoding.UTF8.GetBytes(text);
                 socket?.OutputStream.Write(buffer, 0, buffer.Length);
@@ -60,6 +64,8 @@ namespace REstaurante.Droid
             }
             catch (Exception ex)
             {
+                // A failed connect or write still releases the socket.
+                socket?.Close();
                 throw ex;
             }
         }

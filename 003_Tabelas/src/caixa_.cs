@@ -111,7 +111,7 @@ namespace Tabelas
             }
         }
 
-        private DateTime Hora_fechamento
+        public DateTime Hora_fechamento
         {
             get
             {

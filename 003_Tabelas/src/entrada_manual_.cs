@@ -17,6 +17,7 @@ namespace Tabelas
         private string cod_forncedor;
         private string cod_transp;
         private string cod_nat_op;
+        private string nota;
         private string serie;
         /// <summary>
         /// Money and quantities are double, so sums carry binary rounding: 0.1 + 0.2 gives
@@ -113,7 +114,7 @@ namespace Tabelas
             }
         }
 
-        private string nota
+        public string Nota
         {
             get
             {

@@ -43,7 +43,7 @@ namespace REstaurante.Tests
 
         static NpgsqlConnection Conexao(string banco)
         {
-            var conexao = new NpgsqlConnection("Host=127.0.0.1;Port=5432;Username=postgres;Password=postgres;Database=" + banco);
+            var conexao = new NpgsqlConnection("Host=127.0.0.1;Port=5432;Username=postgres;Password=postgres;Pooling=false;Database=" + banco);
             conexao.Open();
             return conexao;
         }

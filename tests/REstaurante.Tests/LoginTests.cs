@@ -42,6 +42,13 @@ namespace REstaurante.Tests
             Fazer("quit");
             Assert.Contains("== login", Iniciar());
             Assert.Contains("== login", Fazer("type xuser 7", "tap ENTRAR", "tap logout.png"));
+
+            // With the database out of reach, a stored session opens the login page with the error.
+            Fazer("type xuser 7", "tap ENTRAR", "quit");
+            File.WriteAllText(Arquivo("base.txt"), "nao_existe");
+            string sem_banco = Iniciar();
+            Assert.Contains("ALERTA Aviso: 3D000: database \"nao_existe\" does not exist", sem_banco);
+            Assert.Contains("== login", sem_banco);
         }
     }
 

@@ -78,18 +78,29 @@ namespace REstaurante.Tests
             Fazer("select xlist 0", "tap ADICIONAR");
             Assert.Equal("8.00", Valor("select valor from vendas_itens where itens = 2"));
             Assert.Equal("O|55|39.50|7", Mesa(1));
+
+            // Each query has closed its connection: only this one is open.
+            Assert.Equal("0", Valor("select count(*) from pg_stat_activity where datname = current_database() and pid <> pg_backend_pid()"));
         }
 
         [Fact]
-        public void Quantidade_vazia_adiciona_um_item()
+        public void Quantidade_vazia_adiciona_um_item_e_a_que_nao_e_numero_nenhum()
         {
             Cardapio();
             Sql("insert into mesas_abertas_fechada values (1, '55', 'O', 0, 7)");
             Entrar();
-            Fazer("type xnmesa 1", "tap verifica.png", "select xlist 0", "type xquantidade");
+            Fazer("type xnmesa 1", "tap verifica.png", "select xlist 0");
 
+            string parcial = Fazer("type xquantidade -");
+            Assert.DoesNotContain("ERRO:", parcial);
+            Assert.Contains("entry xvalor: 0,00", parcial);
+            Assert.Contains("ALERTA Aviso: Quantidade inválida.", Fazer("tap ADICIONAR"));
+            Assert.Equal("0", Valor("select count(*) from vendas_itens"));
+
+            // A note typed and then unticked is not sent.
+            Fazer("check xcheck", "type xedt sem sal", "check xcheck", "type xquantidade");
             Assert.Contains("ALERTA Aviso: Item adicionado ao pedido.", Fazer("tap ADICIONAR"));
-            Assert.Equal("1.000|10.50|10.50", Valor("select quantidade || '|' || valor || '|' || total from vendas_itens"));
+            Assert.Equal("1.000|10.50|10.50|", Valor("select quantidade || '|' || valor || '|' || total || '|' || obs from vendas_itens"));
         }
 
         [Fact]
@@ -121,12 +132,21 @@ namespace REstaurante.Tests
             Assert.Contains("ALERTA Erro: Mesa atual não está vinculada a nenhuma venda, portanto troca de mesa não foi realizada.", Fazer("type m1 2", "type m2 1", "tap Confirmar"));
             Assert.Contains("ALERTA Erro: Mesa destino está vinculada a uma venda, portanto troca de mesa não foi realizada.", Fazer("type m1 1", "type m2 3", "tap Confirmar"));
             Assert.Contains("ALERTA Erro: Mesa informada não existe.", Fazer("type m2 4", "tap Confirmar"));
+            Assert.Contains("ALERTA Erro: Mesa informada não existe.", Fazer("type m2", "tap Confirmar"));
             Assert.Equal("O|55|31.50|7", Mesa(1));
             Assert.Equal("A|0|0.00|0", Mesa(2));
 
             Assert.Contains("ALERTA Aviso: Troca realizada com sucesso.", Fazer("type m2 2", "tap Confirmar"));
             Assert.Equal("A|0|0.00|0", Mesa(1));
             Assert.Equal("O|55|31.50|7", Mesa(2));
+
+            // A copy that fails (here a table with no value) leaves the origin with its sale.
+            Sql("update mesas_abertas_fechada set valor = null where nr_mesa = 3");
+            string falha = Fazer("tap TROCA DE MESA", "type m1 3", "type m2 1", "tap Confirmar");
+            Assert.Contains("ALERTA Erro: ", falha);
+            Assert.DoesNotContain("Troca realizada com sucesso.", falha);
+            Assert.Equal("O|56|8", Valor("select status || '|' || venda || '|' || garcon from mesas_abertas_fechada where nr_mesa = 3"));
+            Assert.Equal("A|0|0.00|0", Mesa(1));
         }
 
         [Fact]
@@ -171,6 +191,14 @@ namespace REstaurante.Tests
             Assert.Equal("Enviado com Sucesso!", venda.venda(venda).Result);
 #pragma warning restore xUnit1031
             Assert.Equal("5.00", Valor("select preco_custo from vendas_itens"));
+
+            // On a device whose culture writes a decimal point, 1.5 stays 1.5.
+            CultureInfo.CurrentCulture = new CultureInfo("en-US");
+#pragma warning disable xUnit1031
+            Vendas_ meia = new Vendas_(1) { cod_venda = 56, cod_produto = "42", cod_grade = "1", quantidade_ = 1.5 };
+            Assert.Equal("Enviado com Sucesso!", meia.venda(meia).Result);
+#pragma warning restore xUnit1031
+            Assert.Equal("1.500|15.75|0.750", Valor("select quantidade || '|' || total || '|' || pesol from vendas_itens where venda = 56"));
         }
     }
 }

@@ -16,9 +16,10 @@ namespace REstaurante
                 string line;
                 string[] dt = null;
                 string _conexao = null;
+                System.IO.StreamReader reader = null;
                  try {
                                           
-                      System.IO.StreamReader reader = new System.IO.StreamReader("ip.ini");
+                      reader = new System.IO.StreamReader("ip.ini");
                       
                       while ((line = reader.ReadLine()) != null)
                       {
@@ -31,7 +32,7 @@ namespace REstaurante
                       }            
                       reader.Close(); 
 
-                  }catch{}
+                  }catch{ reader?.Close(); }
 
                   return _conexao;
              }
@@ -47,15 +48,17 @@ namespace REstaurante
            return  Task.Run(() =>
                     {
                         string error = null;
+                        NpgsqlCommand cmd = null;
                         try
                         {                 
-                            new NpgsqlCommand(script, bancoDbOpen()).ExecuteNonQuery();                                               
-                            bancoDbOpen().Close();
+                            cmd = new NpgsqlCommand(script, bancoDbOpen());
+                            cmd.ExecuteNonQuery();                                               
+                            cmd.Connection.Close();
                         }
                         catch (Exception e)
                         {
                            error = e.Message;                                                   
-                           bancoDbOpen().Close();
+                           cmd?.Connection.Close();
                         }
                         return error;
             });            
@@ -66,11 +69,12 @@ namespace REstaurante
         public static Task<DataTable> consulta(string script){
             return  Task.Run(() =>
                     {
-                       DataTable dtSelect = new DataTable();try{
-                          NpgsqlDataAdapter daSelect = new NpgsqlDataAdapter(script, bancoDbOpen());                    
+                       DataTable dtSelect = new DataTable();NpgsqlDataAdapter daSelect = null;try{
+                          daSelect = new NpgsqlDataAdapter(script, bancoDbOpen());                    
                           daSelect.Fill(dtSelect);
-                          bancoDbOpen().Close();                         
+                          daSelect.SelectCommand.Connection.Close();                         
                        }catch (Exception){
+                           daSelect?.SelectCommand.Connection.Close();
                            throw;
                        }return dtSelect;
                     });            
@@ -81,13 +85,13 @@ namespace REstaurante
                     {
 
                         int count = 0;
-                        NpgsqlDataReader Ler = new NpgsqlCommand(script, bancoDbOpen()).ExecuteReader();  
+                        NpgsqlDataReader Ler = new NpgsqlCommand(script, bancoDbOpen()).ExecuteReader(CommandBehavior.CloseConnection);  
 
                         while (Ler.Read())
                         {
                             count = Convert.ToInt32(Ler[0].ToString());                  
                         }
-                        bancoDbOpen().Close();
+                        Ler.Close();
                         return count;
                     });
         } 

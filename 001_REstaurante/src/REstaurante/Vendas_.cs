@@ -1,5 +1,6 @@
 using System;
 using System.Data;
+using System.Globalization;
 using System.Linq;
 using System.Threading.Tasks;
 using Xamarin.Forms;
@@ -75,10 +76,9 @@ namespace REstaurante
                     int cod_venda = conexao_postgres.retornar_count("select case when max(itens) is null then 1 else max(itens)+1 end from vendas_itens where venda = "+venda.cod_venda.ToString()).Result;
                     string ret = null;
                     
-                        // Confirms the product and variant pair exists before the detail query.
-                        // This check ignores grade_produtos.ativo, so an inactive variant passes
-                        // here, yields no rows below, and ret stays null.
-                        if (conexao_postgres.retornar_count("select count(*) from produtos join grade_produtos on produtos.codigo = grade_produtos.cod_produto  where produtos.codigo = '" + texto_sql(venda.cod_produto) + "' and grade_produtos.codigo = '" + texto_sql(venda.cod_grade) + "'").Result > 0)
+                        // Confirms the active product and variant pair exists before the detail
+                        // query, so an inactive variant is "Produto não localizado".
+                        if (conexao_postgres.retornar_count("select count(*) from produtos join grade_produtos on produtos.codigo = grade_produtos.cod_produto  where produtos.codigo = '" + texto_sql(venda.cod_produto) + "' and grade_produtos.ativo = 1 and grade_produtos.codigo = '" + texto_sql(venda.cod_grade) + "'").Result > 0)
                         {
                             try
                             {
@@ -160,8 +160,8 @@ namespace REstaurante
                                     _vendas_itens.vr_total_vnd = quantidade * valor;
                                     _vendas_itens.Nr_lote = ("" != "") ? "0" : "0";
                                     _vendas_itens.Quant_lote = Convert.ToDouble(("" != "") ? "0" : "0");
-                                    // Batch dates are fixed placeholders. The parse and the later
-                                    // ToString both depend on the current culture.
+                                    // Batch dates are fixed placeholders, read as 1 January 2010 in
+                                    // dd/MM and MM/dd cultures and written as yyyy-MM-dd for SQL.
                                     _vendas_itens.Dt_fab = Convert.ToDateTime("01/01/2010");
                                     _vendas_itens.Dt_val = Convert.ToDateTime("01/01/2010");
                                     _vendas_itens.Cod_lote = ("" != "") ? 0 : 0;
@@ -169,9 +169,8 @@ namespace REstaurante
                                     _vendas_itens.icms_icmssn = item["icms_icmssn"].ToString();
 
 
-                                    // Numbers are written using the current culture. Removing "."
-                                    // drops group separators and turning "," into "." makes a SQL
-                                    // decimal point. This assumes a comma decimal culture. The
+                                    // Numbers are written in the invariant culture, with a dot as
+                                    // the SQL decimal point whatever the device culture. The
                                     // department comes from this instance, not from the venda
                                     // argument, and impresso_pedido is always written as 2.
                                     string comanda = "INSERT INTO vendas_itens(" +
@@ -182,7 +181,7 @@ namespace REstaurante
                                             "cofins_cst, cofins_vr_base_calculo, cofins_percentual, cofins_valor, pesol, pesob," +
                                             "nr_lote, quant_lote, dt_fab, dt_val,cod_lote,obs,tipo, vr_total_vnd,PRECO_CUSTO,cod_grupo,tecnico,icms_icmssn, cod_departamento, impresso_pedido) " +
                                     "    VALUES (" + _vendas_itens.Itens + ", " + _vendas_itens.Venda + ", " + _vendas_itens.Cod_produto + ", " + _vendas_itens.Cod_grade + ",'" + texto_sql(_vendas_itens.Grade) + "','" + texto_sql(_vendas_itens.Ean) + "', '" + texto_sql(_vendas_itens.Descricao_produto) + "', '" + texto_sql(_vendas_itens.Descricao_fiscal) + "'," +
-                                            "'" + texto_sql(_vendas_itens.Ncm) + "', '" + texto_sql(_vendas_itens.Cfop) + "', '" + texto_sql(_vendas_itens.Unidade) + "', " + _vendas_itens.Quantidade.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Valor.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Total.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Desconto.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Frete.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Outros.ToString().Replace(".", "").Replace(",", ".") + "," + _vendas_itens.Vr_total_trib.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Icms_origem + ", " + _vendas_itens.Icms_cst + ", " + _vendas_itens.Icms_vr_base_calculo.ToString().Replace(".", "").Replace(",", ".") + "," + _vendas_itens.Icms_percentual + ",  " + _vendas_itens.Icms_valor.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Ipi_cst + ", " + _vendas_itens.Ipi_vr_base_calculo.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Ipi_percentual + ", " + _vendas_itens.Ipi_valor.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Pis_cst + ", " + _vendas_itens.Pis_vr_base_calculo.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Pis_percentual + ", " + _vendas_itens.Pis_valor.ToString().Replace(".", "").Replace(",", ".") + "," + _vendas_itens.Cofins_cst + ", " + _vendas_itens.Cofins_vr_base_calculo.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Cofins_percentual + ", " + _vendas_itens.Cofins_valor.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Pesol.ToString().Replace(".", "").Replace(",", ".") + ", " + _vendas_itens.Pesob.ToString().Replace(".", "").Replace(",", ".") + ",'" + texto_sql(_vendas_itens.Nr_lote) + "', " + _vendas_itens.Quant_lote.ToString().Replace(".", "").Replace(",", ".") + ", '" + _vendas_itens.Dt_fab.ToString() + "', '" + _vendas_itens.Dt_val.ToString() + "'," + _vendas_itens.Cod_lote + ",'" + texto_sql(_vendas_itens.Obs) + "'," + _vendas_itens.tipo + "," + _vendas_itens.vr_total_vnd.ToString().Replace(".", "").Replace(",", ".") + "," + _vendas_itens.PRECO_CUSTO.ToString().Replace(".", "").Replace(",", ".") + "," + _vendas_itens.cod_grupo + "," + _vendas_itens.tecnico + ",'" + texto_sql(_vendas_itens.icms_icmssn) + "','" + cod_departamento + "',2);";
+                                            "'" + texto_sql(_vendas_itens.Ncm) + "', '" + texto_sql(_vendas_itens.Cfop) + "', '" + texto_sql(_vendas_itens.Unidade) + "', " + _vendas_itens.Quantidade.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Valor.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Total.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Desconto.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Frete.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Outros.ToString(CultureInfo.InvariantCulture) + "," + _vendas_itens.Vr_total_trib.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Icms_origem + ", " + _vendas_itens.Icms_cst + ", " + _vendas_itens.Icms_vr_base_calculo.ToString(CultureInfo.InvariantCulture) + "," + _vendas_itens.Icms_percentual + ",  " + _vendas_itens.Icms_valor.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Ipi_cst + ", " + _vendas_itens.Ipi_vr_base_calculo.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Ipi_percentual + ", " + _vendas_itens.Ipi_valor.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Pis_cst + ", " + _vendas_itens.Pis_vr_base_calculo.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Pis_percentual + ", " + _vendas_itens.Pis_valor.ToString(CultureInfo.InvariantCulture) + "," + _vendas_itens.Cofins_cst + ", " + _vendas_itens.Cofins_vr_base_calculo.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Cofins_percentual + ", " + _vendas_itens.Cofins_valor.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Pesol.ToString(CultureInfo.InvariantCulture) + ", " + _vendas_itens.Pesob.ToString(CultureInfo.InvariantCulture) + ",'" + texto_sql(_vendas_itens.Nr_lote) + "', " + _vendas_itens.Quant_lote.ToString(CultureInfo.InvariantCulture) + ", '" + _vendas_itens.Dt_fab.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture) + "', '" + _vendas_itens.Dt_val.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture) + "'," + _vendas_itens.Cod_lote + ",'" + texto_sql(_vendas_itens.Obs) + "'," + _vendas_itens.tipo + "," + _vendas_itens.vr_total_vnd.ToString(CultureInfo.InvariantCulture) + "," + _vendas_itens.PRECO_CUSTO.ToString(CultureInfo.InvariantCulture) + "," + _vendas_itens.cod_grupo + "," + _vendas_itens.tecnico + ",'" + texto_sql(_vendas_itens.icms_icmssn) + "','" + cod_departamento + "',2);";
 
                                     // A non-null result is treated as an error text. Returning the
                                     // SQL with it exposes the failing statement to the caller.

@@ -37,15 +37,17 @@ namespace REstaurante
                 return Task.Run(() =>
                 {
                     string e = null;
+                    NpgsqlCommand cmd = null;
                     try
                     {                 
-                        comando(script, parametros).ExecuteNonQuery();                                               
-                        bancoDbOpen().Close();
+                        cmd = comando(script, parametros);
+                        cmd.ExecuteNonQuery();                                               
+                        cmd.Connection.Close();
                     }
                     catch (Exception ex)
                     {
                         e = ex.Message;                                                   
-                        bancoDbOpen().Close();
+                        cmd?.Connection.Close();
                     }
                     return e;
                 });            
@@ -56,14 +58,16 @@ namespace REstaurante
                 return Task.Run(() =>
                 {
                     DataTable dt = new DataTable();
+                    NpgsqlDataAdapter da = null;
                     try
                     {
-                        NpgsqlDataAdapter da = new NpgsqlDataAdapter(script, bancoDbOpen());                    
+                        da = new NpgsqlDataAdapter(script, bancoDbOpen());                    
                         da.Fill(dt);
-                        bancoDbOpen().Close();
+                        da.SelectCommand.Connection.Close();
                     }
                     catch (Exception)
                     {
+                        da?.SelectCommand.Connection.Close();
                         throw;
                     }
                     return dt;
@@ -77,13 +81,13 @@ namespace REstaurante
 
             return Task.Run(() =>
             {
-                NpgsqlDataReader Ler = new NpgsqlCommand(script, bancoDbOpen()).ExecuteReader();
+                NpgsqlDataReader Ler = new NpgsqlCommand(script, bancoDbOpen()).ExecuteReader(CommandBehavior.CloseConnection);
 
                 while (Ler.Read())
                 {
                     count = Convert.ToInt32(Ler[0].ToString());
                 }
-                bancoDbOpen().Close();
+                Ler.Close();
 
                 return count;
             });
@@ -95,13 +99,13 @@ namespace REstaurante
 
             return Task.Run(() =>
             {
-                NpgsqlDataReader Ler = new NpgsqlCommand(script, bancoDbOpen()).ExecuteReader();
+                NpgsqlDataReader Ler = new NpgsqlCommand(script, bancoDbOpen()).ExecuteReader(CommandBehavior.CloseConnection);
 
                 while (Ler.Read())
                 {
                     valor = Convert.ToDouble(Ler[0].ToString());
                 }
-                bancoDbOpen().Close();
+                Ler.Close();
 
                 return valor;
             });            
@@ -113,13 +117,13 @@ namespace REstaurante
 
             return Task.Run(() =>
             {
-                NpgsqlDataReader Ler = comando(script, parametros).ExecuteReader();
+                NpgsqlDataReader Ler = comando(script, parametros).ExecuteReader(CommandBehavior.CloseConnection);
 
                 while (Ler.Read())
                 {
                     str = Convert.ToString(Ler[0].ToString());                
                 }
-                bancoDbOpen().Close();
+                Ler.Close();
                 return str;
             });
         }

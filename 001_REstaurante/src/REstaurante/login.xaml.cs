@@ -38,7 +38,7 @@ namespace REstaurante
 
             try
             {
-                conexao_postgres.bancoDbOpen();
+                conexao_postgres.bancoDbOpen().Close();
                 DisplayAlert("Aviso", "Conectado", "Ok");
                  
 
@@ -48,10 +48,12 @@ namespace REstaurante
             }                  
         }
 
-        public login(string back){
+        public login(string back) : this(){
             
+            // A page that is not shown yet has an empty stack, so there is nothing below to remove.
             var _mainpage = Navigation.NavigationStack.Count;
-            Navigation.RemovePage(Navigation.NavigationStack[_mainpage - 2]);            
+            if (_mainpage >= 2)
+                Navigation.RemovePage(Navigation.NavigationStack[_mainpage - 2]);            
         }
 
         

@@ -27,7 +27,7 @@ namespace REstaurante
             xdata.Text = DateTime.Now.ToLongDateString().ToUpper();
             try
             {
-                conexao_postgres.bancoDbOpen();
+                conexao_postgres.bancoDbOpen().Close();
                 try
                 {
                     Navigation.PopAllPopupAsync(true);
@@ -61,7 +61,7 @@ namespace REstaurante
             xdata.Text = DateTime.Now.ToLongDateString().ToUpper();
             try
             {
-                conexao_postgres.bancoDbOpen();
+                conexao_postgres.bancoDbOpen().Close();
 
             }
             catch (Exception e)
@@ -150,13 +150,16 @@ namespace REstaurante
                     if (t1 == "A") //comparo se o retorno da string e igual a A 
                     {
                         await Navigation.PushPopupAsync(new loading());
-                        string cod_venda = conexao_postgres.retornar_string("select coalesce(max(cast(venda as integer)),0)+1 from vendas").Result;
+                        // O numero (maior venda + 1) e lido e gravado num so comando, com vendas travada ate o commit,
+                        // para que dois garcons nao gravem o mesmo numero; um erro cai no catch e a venda nao abre
+                        string cod_venda = conexao_postgres.retornar_string("begin; lock table vendas in share row exclusive mode; insert into vendas(cod_empresa,cod_destinatario,venda,cod_vendedor,garcon,data,data_hora) select 1,1,coalesce(max(cast(venda as integer)),0)+1," + Convert.ToInt32(cod_user) + "," + Convert.ToInt32(cod_user) + ",now(),current_time from vendas returning venda; commit").Result;// insiro os itens na tabela venda para liberar o id e numero de venda
                         await Task.Delay(300);
-                        string insert_vendas = conexao_postgres.excutar_script("insert into vendas(cod_empresa,cod_destinatario,venda,cod_vendedor,garcon,data,data_hora) values(1,1,'" + cod_venda + "'," + cod_user + "," + cod_user + ",now(),current_time)").Result;// insiro os itens na tabela venda para liberar o id e numero de venda
+                        string insert_mesa = conexao_postgres.excutar_script("update mesas_abertas_fechada set status = 'O', venda = '" + cod_venda + "', garcon = " + cod_user + " where nr_mesa = " + nr_mesa.ToString() + "").Result;
                         await Task.Delay(100);
-                        if (String.IsNullOrEmpty(insert_vendas))
+                        if (!String.IsNullOrEmpty(insert_mesa))
                         {
-                            string insert_mesa = conexao_postgres.excutar_script("update mesas_abertas_fechada set status = 'O', venda = '" + cod_venda + "', garcon = " + cod_user + " where nr_mesa = " + nr_mesa.ToString() + "").Result;
+                            DisplayAlert("Erro", insert_mesa, "Ok");
+                            return;
                         }
 
                         await Task.Delay(600);

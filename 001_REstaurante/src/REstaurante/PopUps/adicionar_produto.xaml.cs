@@ -85,7 +85,7 @@ namespace REstaurante.PopUps
             if (string.IsNullOrEmpty(xquantidade.Text))
                 xvalor.Text = (valor_prod * 0).ToString("N2");
             else
-                xvalor.Text = (valor_prod * Convert.ToDouble(xquantidade.Text)).ToString("N2");
+                xvalor.Text = (valor_prod * (double.TryParse(xquantidade.Text, out double quantidade) ? quantidade : 0)).ToString("N2");
         }
 
         /// <summary>
@@ -95,6 +95,13 @@ namespace REstaurante.PopUps
         /// <param name="e"></param>
         private async void InserirProduto(object sender, EventArgs e)
         {
+            // A quantity that is not a number, such as a lone "-", is not sent; an empty one counts as 1.
+            if (!string.IsNullOrEmpty(xquantidade.Text) && !double.TryParse(xquantidade.Text, out _))
+            {
+                DisplayAlert("Aviso", "Quantidade inválida.", "Ok");
+                return;
+            }
+
             // The quantity goes out as the raw entry text, and the total as the already formatted
             // text of xvalor.
             var itens = new Lista_Itens
@@ -163,6 +170,8 @@ namespace REstaurante.PopUps
                 // declared in the XAML grid, so the declared children must stay at eight for this
                 // removal to hit it.
                 xgrid.Children.RemoveAt(8);
+                // edt gets a new empty editor, so the discarded note is not sent.
+                edt = new Editor();
                 xgrid.Children.Add(btn_add, 3, 3);
                 Grid.SetColumnSpan(btn_add, 2);
                 xgrid.Children.Add(xcheck, 0, 3);

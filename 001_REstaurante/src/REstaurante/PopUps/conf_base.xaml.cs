@@ -32,7 +32,7 @@ namespace REstaurante.PopUps
 			Task.Delay(200);
 			try
 			{
-				conexao_postgres.bancoDbOpen();
+				conexao_postgres.bancoDbOpen().Close();
 				this.Navigation.PopAllPopupAsync(false);
 			}
 			catch(Exception v)

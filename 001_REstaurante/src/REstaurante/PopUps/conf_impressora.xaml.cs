@@ -59,7 +59,7 @@ namespace REstaurante.PopUps
 
                 try
                 {
-                    conexao_postgres.bancoDbOpen();
+                    conexao_postgres.bancoDbOpen().Close();
                     // Reached only if opening the database did not throw, so a failure keeps the
                     // popup open with the error shown.
                     Rg.Plugins.Popup.Extensions.NavigationExtension.PopAllPopupAsync(Navigation, false);

@@ -23,7 +23,7 @@ namespace REstaurante.PopUps
             Task.Delay(200);
          try
             {
-                conexao_postgres.bancoDbOpen();
+                conexao_postgres.bancoDbOpen().Close();
                 // Closes every open popup, not only this one.
                 Navigation.PopAllPopupAsync(false);
             }catch(Exception em)

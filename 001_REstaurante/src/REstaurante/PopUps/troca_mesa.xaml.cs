@@ -4,6 +4,7 @@ using Rg.Plugins.Popup.Extensions;
 using Rg.Plugins.Popup.Services;
 using System;
 using System.Data;
+using System.Globalization;
 using System.Linq;
 using System.Net.Http;
 using System.Net.Http.Headers;
@@ -32,8 +33,8 @@ namespace REstaurante.PopUps
             // existing table.
             int ultima_mesa = conexao_postgres.retornar_count("select max(nr_mesa) from mesas_abertas_fechada").Result;
 
-            // Convert.ToInt32 throws on empty or non-numeric entry text.
-            if (ultima_mesa >= Convert.ToInt32(m1.Text) && ultima_mesa >= Convert.ToInt32(m2.Text))
+            // An empty or non-numeric entry counts as a table that does not exist.
+            if (int.TryParse(m1.Text, out int origem) && int.TryParse(m2.Text, out int destino) && ultima_mesa >= origem && ultima_mesa >= destino)
             {
                 // Status "O" marks an occupied table and "A" a free one.
                 if (conexao_postgres.retornar_string("select status from mesas_abertas_fechada where nr_mesa = " + Convert.ToInt32(m1.Text)).Result != "O")
@@ -51,8 +52,10 @@ namespace REstaurante.PopUps
                     else
                     {
                         // The move runs before the message so other screens reload data that has
-                        // already moved. Subscribers must listen for Messagem on "TrocaMesa".
-                        MudancaOk(); //REALIZA TROCA DE MESA
+                        // already moved; a failed move sends no message. Subscribers must listen
+                        // for Messagem on "TrocaMesa".
+                        if (!MudancaOk()) //REALIZA TROCA DE MESA
+                            return;
                         Messagem message = new Messagem() { Titulo = "0", Valor = "Ok" };
                         try
                         {
@@ -76,9 +79,9 @@ namespace REstaurante.PopUps
 
         /// <summary>
         /// Copies venda, status, valor and garcon to the destination, then resets the origin. The
-        /// copy must come first or the sale data is gone.
+        /// copy must come first, and a failed copy leaves the origin as it is and returns false.
         /// </summary>
-        void MudancaOk()
+        bool MudancaOk()
         {
             //REALIZA TROCA
             //INSERE OS DADOS DE VENDA NA MESA DESTINO
@@ -86,19 +89,24 @@ namespace REstaurante.PopUps
             {                
                 try
                 {
-                    // Parses under a comma-decimal culture and writes back with a dot for SQL,
-                    // e.g. "12.50" -> 12.5 -> "12.5".
-                    double valor = Convert.ToDouble(dr.ItemArray[3].ToString().Replace(".", ","));
+                    // Written back with a dot for SQL in any culture, e.g. 12.50 -> "12.5".
+                    double valor = Convert.ToDouble(dr.ItemArray[3]);
                     // Doubling single quotes keeps text inside the SQL literal.
-                    _ = conexao_postgres.excutar_script("update mesas_abertas_fechada set venda = '" + dr.ItemArray[1].ToString().Replace("'", "''") +
+                    string erro_copia = conexao_postgres.excutar_script("update mesas_abertas_fechada set venda = '" + dr.ItemArray[1].ToString().Replace("'", "''") +
                             "',  status = '" + dr.ItemArray[2].ToString().Replace("'", "''") +
-                            "', valor = " + valor.ToString().Replace(",", ".") +
+                            "', valor = " + valor.ToString(CultureInfo.InvariantCulture) +
                             ", garcon = " + Convert.ToInt32(dr.ItemArray[4].ToString() ).ToString() +
                             " where nr_mesa = " + Convert.ToInt32(m2.Text)).Result;                    
+                    if (erro_copia != null)
+                    {
+                        DisplayAlert("Erro", erro_copia, "Ok");
+                        return false;
+                    }
                 }
                 catch (Exception erro)
                 {
                     DisplayAlert("Erro", erro.Message, "Ok");                    
+                    return false;
                 }
 
                 //RETIRA OS DADOS DA MESA DE ORIGEM
@@ -112,6 +120,7 @@ namespace REstaurante.PopUps
                     DisplayAlert("Erro", erro.Message, "Ok");
                 }
             }
+            return true;
         }
     }
 }
