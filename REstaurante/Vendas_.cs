@@ -73,7 +73,7 @@ namespace REstaurante
                     // Next item number for this order is max(itens)+1, or 1 when the order has no
                     // items yet. Two concurrent calls for the same order can read the same
                     // maximum.
-                    int cod_venda = conexao_postgres.retornar_count("select case when max(itens) is null then 1 else max(itens)+1 end from vendas_itens where venda = "+venda.cod_venda.ToString()).Result;
+                    int proximo_item = conexao_postgres.retornar_count("select case when max(itens) is null then 1 else max(itens)+1 end from vendas_itens where venda = "+venda.cod_venda.ToString()).Result;
                     string ret = null;
                     
                         // Confirms the active product and variant pair exists before the detail
@@ -90,8 +90,8 @@ namespace REstaurante
                                     Tabelas.vendas_itens_ _vendas_itens = new Tabelas.vendas_itens_();
 
 
-                                    _vendas_itens.Itens = cod_venda;
-                                    _vendas_itens.Venda = Convert.ToInt32(venda.cod_venda);
+                                    _vendas_itens.Itens = proximo_item;
+                                    _vendas_itens.Venda = venda.cod_venda;
                                     _vendas_itens.Cod_produto = Convert.ToInt32(item["codigo"].ToString());
                                     _vendas_itens.Cod_grade = Convert.ToInt32(item["cod_grad"].ToString());
                                     _vendas_itens.Grade = item["grade"].ToString();
@@ -130,43 +130,38 @@ namespace REstaurante
                                 // no ibpt row exists for the NCM, the result depends on what
                                 // retornar_valor returns.
                                 _vendas_itens.Vr_total_trib = vr_aprox_tribut(item["ncm"].ToString(), quantidade*valor).Result ;
-                                    // The origin and the IPI, PIS and COFINS fields below always
-                                    // evaluate to zero. Only the ICMS CST is taken from the
-                                    // product.
-                                    _vendas_itens.Icms_origem = Convert.ToInt32(("" == "") ? "0" : "0");
+                                    // The origin and the IPI, PIS and COFINS fields below are
+                                    // zero. Only the ICMS CST is taken from the product.
+                                    _vendas_itens.Icms_origem = 0;
                                     _vendas_itens.Icms_cst = Convert.ToInt32(item["cst_saida"].ToString());
-                                    _vendas_itens.Icms_vr_base_calculo = Convert.ToDouble(("" == "") ? "0" : "0");
-                                    _vendas_itens.Icms_percentual = Convert.ToInt32(("" == "") ? "0" : "0");
-                                    _vendas_itens.Icms_valor = Convert.ToDouble(("" == "") ? "0" : "0");
-                                    _vendas_itens.Ipi_cst = Convert.ToInt32(("" == "") ? "0" : "0");
-                                    _vendas_itens.Ipi_vr_base_calculo = Convert.ToDouble(("" == "") ? "0" : "0");
-                                    _vendas_itens.Ipi_percentual = Convert.ToInt32(("" == "") ? "0" : "0");
-                                    _vendas_itens.Ipi_valor = Convert.ToDouble(("" == "") ? "0" : "0");
-                                    _vendas_itens.Pis_cst = Convert.ToInt32(("" == "") ? "0" : "0");
-                                    _vendas_itens.Pis_vr_base_calculo = Convert.ToDouble(("" == "") ? "0" : "0");
-                                    _vendas_itens.Pis_percentual = Convert.ToInt32(("" == "") ? "0" : "0");
-                                    _vendas_itens.Pis_valor = Convert.ToDouble(("" == "") ? "0" : "0");
-                                    _vendas_itens.Cofins_cst = Convert.ToInt32(("" == "") ? "0" : "0");
-                                    _vendas_itens.Cofins_vr_base_calculo = Convert.ToDouble(("" == "") ? "0" : "0");
-                                    _vendas_itens.Cofins_percentual = Convert.ToInt32(("" == "") ? "0" : "0");
-                                    _vendas_itens.Cofins_valor = Convert.ToDouble(("" == "") ? "0" : "0");
-                                    var sPesol = Convert.ToDouble(item["pesol"].ToString());
-                                    var sPesob = Convert.ToDouble(item["pesob"].ToString());
+                                    _vendas_itens.Icms_vr_base_calculo = 0;
+                                    _vendas_itens.Icms_percentual = 0;
+                                    _vendas_itens.Icms_valor = 0;
+                                    _vendas_itens.Ipi_cst = 0;
+                                    _vendas_itens.Ipi_vr_base_calculo = 0;
+                                    _vendas_itens.Ipi_percentual = 0;
+                                    _vendas_itens.Ipi_valor = 0;
+                                    _vendas_itens.Pis_cst = 0;
+                                    _vendas_itens.Pis_vr_base_calculo = 0;
+                                    _vendas_itens.Pis_percentual = 0;
+                                    _vendas_itens.Pis_valor = 0;
+                                    _vendas_itens.Cofins_cst = 0;
+                                    _vendas_itens.Cofins_vr_base_calculo = 0;
+                                    _vendas_itens.Cofins_percentual = 0;
+                                    _vendas_itens.Cofins_valor = 0;
                                     // Net and gross weights scale with quantity, e.g. 0.5 kg times
                                     // 3 gives 1.5.
-                                    _vendas_itens.Pesol = sPesol * quantidade;
-                                    _vendas_itens.Pesob = sPesob * quantidade;
+                                    _vendas_itens.Pesol = Convert.ToDouble(item["pesol"].ToString()) * quantidade;
+                                    _vendas_itens.Pesob = Convert.ToDouble(item["pesob"].ToString()) * quantidade;
                                     _vendas_itens.tipo = Convert.ToInt16(item["flag_tipo"].ToString());
                                     _vendas_itens.vr_total_vnd = quantidade * valor;
-                                    _vendas_itens.Nr_lote = ("" != "") ? "0" : "0";
-                                    _vendas_itens.Quant_lote = Convert.ToDouble(("" != "") ? "0" : "0");
+                                    _vendas_itens.Nr_lote = "0";
+                                    _vendas_itens.Quant_lote = 0;
                                     // Batch dates are fixed placeholders, read as 1 January 2010 in
                                     // dd/MM and MM/dd cultures and written as yyyy-MM-dd for SQL.
                                     _vendas_itens.Dt_fab = Convert.ToDateTime("01/01/2010");
                                     _vendas_itens.Dt_val = Convert.ToDateTime("01/01/2010");
-                                    _vendas_itens.Cod_lote = ("" != "") ? 0 : 0;
-                                    
-                                    _vendas_itens.icms_icmssn = item["icms_icmssn"].ToString();
+                                    _vendas_itens.Cod_lote = 0;
 
 
                                     // Numbers are written in the invariant culture, with a dot as
