@@ -35,20 +35,13 @@ namespace REstaurante
 
             System.Data.DataTable consulta = conexao_postgres.consulta("select * from vendas_itens where venda = '" + num_venda.Replace("'", "''") + "'").Result;
 
-            System.Data.DataTable table = new System.Data.DataTable("tableName");
-
-            foreach (System.Data.DataColumn colu in consulta.Columns)
-            {
-                table.Columns.Add(colu.ColumnName, typeof(string));
-            }
-
             // The item template binds ItemArray positions 7, 12, 13 and 14, so the column order of
             // vendas_itens must stay fixed.
             xlist.ItemsSource = consulta.Select().ToList();
 
             xvalor.Text = "VALOR TOTAL: R$ " + conexao_postgres.retornar_valor("select valor from mesas_abertas_fechada where nr_mesa =" + nr_mesa).Result.ToString();
             // Adds the 10% service charge, e.g. 50 becomes 55.
-            xvalor10.Text = "VALOR COM 10%: R$ " + ((double)(conexao_postgres.retornar_valor("select valor from mesas_abertas_fechada where nr_mesa =" + nr_mesa).Result * 1.1)).ToString();
+            xvalor10.Text = "VALOR COM 10%: R$ " + (conexao_postgres.retornar_valor("select valor from mesas_abertas_fechada where nr_mesa =" + nr_mesa).Result * 1.1).ToString();
 
         }
 

@@ -36,7 +36,7 @@ namespace REstaurante
         {          
                 return Task.Run(() =>
                 {
-                    string e = null;
+                    string erro = null;
                     NpgsqlCommand cmd = null;
                     try
                     {                 
@@ -46,10 +46,10 @@ namespace REstaurante
                     }
                     catch (Exception ex)
                     {
-                        e = ex.Message;                                                   
+                        erro = ex.Message;                                                   
                         cmd?.Connection.Close();
                     }
-                    return e;
+                    return erro;
                 });            
         }
 
@@ -121,7 +121,7 @@ namespace REstaurante
 
                 while (Ler.Read())
                 {
-                    str = Convert.ToString(Ler[0].ToString());                
+                    str = Ler[0].ToString();                
                 }
                 Ler.Close();
                 return str;

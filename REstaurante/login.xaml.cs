@@ -51,9 +51,9 @@ namespace REstaurante
         public login(string back) : this(){
             
             // A page that is not shown yet has an empty stack, so there is nothing below to remove.
-            var _mainpage = Navigation.NavigationStack.Count;
-            if (_mainpage >= 2)
-                Navigation.RemovePage(Navigation.NavigationStack[_mainpage - 2]);            
+            var paginas = Navigation.NavigationStack.Count;
+            if (paginas >= 2)
+                Navigation.RemovePage(Navigation.NavigationStack[paginas - 2]);            
         }
 
         

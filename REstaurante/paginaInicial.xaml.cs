@@ -45,13 +45,7 @@ namespace REstaurante
         }
         public string Ret_ip()
         {
-            string ipString;
-            ipString = string.Empty;
-            String strHostName = String.Empty;
-            strHostName = Dns.GetHostName();
-            IPHostEntry ipEntry = Dns.GetHostEntry(strHostName);
-            IPAddress[] address = ipEntry.AddressList;
-            return address.Last().ToString();
+            return Dns.GetHostEntry(Dns.GetHostName()).AddressList.Last().ToString();
         }
 
         public paginaInicial(string n_vendedor, string n_user)
@@ -145,9 +139,9 @@ namespace REstaurante
                 int nr_mesa = Convert.ToInt32(xnmesa.Text);
                 if (conexao_postgres.retornar_count("select count(*) from mesas_abertas_fechada").Result >= nr_mesa) //testo para ver se o numero da mesa esta acima do limite
                 {
-                    var t1 = conexao_postgres.retornar_string("select status from mesas_abertas_fechada where nr_mesa = " + nr_mesa.ToString()).Result;//verifico se a mesa esta fechada
+                    var status = conexao_postgres.retornar_string("select status from mesas_abertas_fechada where nr_mesa = " + nr_mesa.ToString()).Result;//verifico se a mesa esta fechada
 
-                    if (t1 == "A") //comparo se o retorno da string e igual a A 
+                    if (status == "A") //comparo se o retorno da string e igual a A 
                     {
                         await Navigation.PushPopupAsync(new loading());
                         // O numero (maior venda + 1) e lido e gravado num so comando, com vendas travada ate o commit,
@@ -166,7 +160,7 @@ namespace REstaurante
                         entrar = true;
                         await Task.Delay(200);
                     }
-                    else if (t1 == "R")
+                    else if (status == "R")
                     {
                         DisplayAlert("Aviso", "Aguardando pagamento.", "Ok");
                     }

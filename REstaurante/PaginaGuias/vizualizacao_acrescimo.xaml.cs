@@ -22,9 +22,9 @@ namespace REstaurante.PaginaGuias
             carregaListView(codigo_vendedor);
             // List height is 55% of the main page width, and a negative bottom margin of a quarter
             // of that pulls the totals up. For example, width 400 gives height 220 and margin -55.
-            double radio = (double)Application.Current.MainPage.Width * 0.55;
-            xlist.HeightRequest = radio;
-            xlist.Margin = new Thickness(20, -20, 20, (radio * 0.25) * -1);
+            double altura = Application.Current.MainPage.Width * 0.55;
+            xlist.HeightRequest = altura;
+            xlist.Margin = new Thickness(20, -20, 20, (altura * 0.25) * -1);
 
 
 

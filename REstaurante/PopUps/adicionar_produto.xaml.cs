@@ -137,7 +137,8 @@ namespace REstaurante.PopUps
         {
             if (xcheck.IsChecked)
             {
-                var Xedit = new Editor()
+                // edt is replaced so InserirProduto reads the editor that is on screen.
+                edt = new Editor()
                 {
                     HeightRequest = 100,
                     Placeholder = "Adicione sua observação aqui",
@@ -146,8 +147,6 @@ namespace REstaurante.PopUps
                     BackgroundColor = Color.FromHex("#f5f9fa"),
                 };
 
-                // edt is replaced so InserirProduto reads the editor that is on screen.
-                edt = Xedit;
                 edt.ClassId = "xedt";
                 // The note editor takes rows 3 and 4, so the checkbox, its label and the button
                 // move to row 5.
