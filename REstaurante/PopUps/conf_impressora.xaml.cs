@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Threading.Tasks;
+using Rg.Plugins.Popup.Extensions;
 using Rg.Plugins.Popup.Pages;
 using Xamarin.Forms;
 using Xamarin.Forms.Xaml;
@@ -45,7 +46,7 @@ namespace REstaurante.PopUps
 
         private void Fechar(object sender, EventArgs e)
         {
-            Rg.Plugins.Popup.Extensions.NavigationExtension.PopAllPopupAsync(Navigation, true);
+            Navigation.PopAllPopupAsync(true);
         }
 
         private void Confirmar(object sender, EventArgs e)
@@ -62,7 +63,7 @@ namespace REstaurante.PopUps
                     conexao_postgres.bancoDbOpen().Close();
                     // Reached only if opening the database did not throw, so a failure keeps the
                     // popup open with the error shown.
-                    Rg.Plugins.Popup.Extensions.NavigationExtension.PopAllPopupAsync(Navigation, false);
+                    Navigation.PopAllPopupAsync(false);
                 }
                 catch(Exception up)
                 {
