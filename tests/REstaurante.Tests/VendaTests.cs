@@ -79,8 +79,12 @@ namespace REstaurante.Tests
             Assert.Equal("8.00", Valor("select valor from vendas_itens where itens = 2"));
             Assert.Equal("O|55|39.50|7", Mesa(1));
 
-            // Each query has closed its connection: only this one is open.
-            Assert.Equal("0", Valor("select count(*) from pg_stat_activity where datname = current_database() and pid <> pg_backend_pid()"));
+            // Each query has closed its connection: only this one is open, once the server has seen
+            // the others end.
+            string outras = "select count(*) from pg_stat_activity where datname = current_database() and pid <> pg_backend_pid()";
+            for (int i = 0; i < 50 && Valor(outras) != "0"; i++)
+                System.Threading.Thread.Sleep(100);
+            Assert.Equal("0", Valor(outras));
         }
 
         [Fact]
